@@ -1577,7 +1577,7 @@ endprozedur:
     ''' An empty caption, set when a book is closed, blocks rotation.
     ''' </summary>
     Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem16.Click
-        If MenuItem16.Text = "" Then Exit Sub
+        If Trim(MenuItem16.Text) = "" Then Exit Sub
         Select Case Microsoft.WindowsCE.Forms.SystemSettings.ScreenOrientation
             Case Microsoft.WindowsCE.Forms.ScreenOrientation.Angle0
                 Microsoft.WindowsCE.Forms.SystemSettings.ScreenOrientation = Microsoft.WindowsCE.Forms.ScreenOrientation.Angle90

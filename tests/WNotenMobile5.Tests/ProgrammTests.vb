@@ -10,6 +10,10 @@ Public Class ProgrammTests
                                     gesehen = f.GetType.Name & "|" & f.Text & "|" & f.Visible & "|" & f.Menu.MenuItems(0).Text & "|" & f.Menu.MenuItems(1).Text
                                     f.Close()
                                 End Sub
+        ' Forms left open by a failed test would stand before the program's own.
+        For Each f In Application.OpenForms.Cast(Of Form).ToList
+            f.Dispose()
+        Next
         AddHandler Application.Idle, h
         Try
             Form1.Main()
