@@ -23,31 +23,19 @@ Public Class SpeichernTests
         f.Dispose()
     End Sub
 
-    <Fact>
-    Sub Ja_speichert_und_fuehrt_dann_die_Aktion_aus()
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Sub Ja_speichert_Nein_verwirft_und_dann_folgt_die_Aktion(ja As Boolean)
         For Each a In Aktionen
-            Dim f = Oeffnen(Kopie("Ja"))
+            Dim f = Oeffnen(Kopie("Frage"))
             NoteEingeben(f, 0, 1, "5")
             a.Menue(f).PerformClick()
             Assert.True(f.Panel2.Visible)
-            f.Button4.PerformClick()
+            If ja Then f.Button4.PerformClick() Else f.Button5.PerformClick()
             Assert.True(a.Danach(f))
             Assert.Equal("", f.MenuItem16.Text)
-            Assert.Equal("5 ", Laden("Ja").schüler(0).noten(0).wert)
-            f.Dispose()
-        Next
-    End Sub
-
-    <Fact>
-    Sub Nein_fuehrt_die_Aktion_ohne_Speichern_aus()
-        For Each a In Aktionen
-            Dim f = Oeffnen(Kopie("Nein"))
-            NoteEingeben(f, 0, 1, "5")
-            a.Menue(f).PerformClick()
-            Assert.True(f.Panel2.Visible)
-            f.Button5.PerformClick()
-            Assert.True(a.Danach(f))
-            Assert.Equal("2 ", Laden("Nein").schüler(0).noten(0).wert)
+            Assert.Equal(If(ja, "5 ", "2 "), Laden("Frage").schüler(0).noten(0).wert)
             f.Dispose()
         Next
     End Sub
