@@ -195,6 +195,7 @@ Private Sub InitializeComponent()
         Me.nf.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Regular)
         Me.nf.Location = New System.Drawing.Point(0, 0)
         Me.nf.Name = "nf"
+        Me.nf.ReadOnly = True
         Me.nf.Size = New System.Drawing.Size(240, 268)
         Me.nf.TabIndex = 7
         Me.nf.Visible = False

@@ -1080,7 +1080,7 @@ Public Class Form1
         If InStr("01234567890+- ", Mid(h, 1, 1)) = 0 Then GoTo endprozedur
 
         If InStr("01234567890+- ", Mid(h, 2, 1)) = 0 Then GoTo endprozedur
-        If h = "+-" Or h = "-+" Or h = "++" Or h = "--" Then GoTo endprozedur
+        If h = "+-" Or h = "-+" Or h = "++" Or h = "--" Or h = " -" Or h = "+ " Then GoTo endprozedur
         If k.kollegstufe = True Then
             If InStr(h, "+") > 0 Or InStr(h, "-") > 0 Then GoTo endprozedur
             If CInt(h) < 0 Or CInt(h) > 15 Then GoTo endprozedur

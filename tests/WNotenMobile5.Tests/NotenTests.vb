@@ -24,11 +24,18 @@ Public Class NotenTests
     <Fact>
     Sub Falsche_Note_laesst_das_Feld_offen_und_das_Buch_unveraendert()
         Dim f = Oeffnen(Beispiel)
-        For Each eingabe In {"7", "++", "x"}
+        For Each eingabe In {"7", "++", "x", "-", "+"}
             NoteEingeben(f, 1, 1, eingabe)
             Assert.True(f.ip.Visible)
             Assert.Equal("3-", Wert(f, 1, 0))
         Next
+        ' Typed straight into the grid, a grade is not taken: the grid is read-only.
+        Dim spalte = CType(f.nf.TableStyles(0).GridColumnStyles(1), DataGridTextBoxColumn)
+        f.nf.BeginEdit(spalte, 1)
+        spalte.TextBox.Text = "9"
+        f.nf.EndEdit(spalte, 1, False)
+        Assert.Equal("3-", f.nf(1, 1))
+        Assert.Equal("3-", Wert(f, 1, 0))
         Assert.False(Feld(f, "speichern"))
         f.Dispose()
     End Sub
