@@ -48,7 +48,7 @@ Public Function klasse_laden(ByRef k As klasse, ByVal fname As String) As Boolea
     Dim sin As String
     Dim fs As New IO.FileStream(fname, IO.FileMode.Open)
     Dim sr As New IO.StreamReader(fs)
-
+    Try
 
     sin = sr.ReadLine() '"Kennung"der Version
     k.fach = crypt(sin, False)
@@ -112,10 +112,12 @@ Public Function klasse_laden(ByRef k As klasse, ByVal fname As String) As Boolea
         Next sct
     Next ect
 
+    Finally
     sr.Close()
     fs.Close()
     sr.Dispose()
     fs.Dispose()
+    End Try
     Return True
 End Function 'hat funktioniert; laden
 Public Function klasse_speichern(ByRef k As klasse, ByVal fname As String) As Boolean
@@ -188,7 +190,7 @@ Public Function klasse_speichern(ByRef k As klasse, ByVal fname As String) As Bo
     fs.Close()
     sw.Dispose()
     fs.Dispose()
-
+    Return True
 End Function 'läuft; speichern
 
 '======== zur Verschlüsselung

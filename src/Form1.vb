@@ -606,6 +606,9 @@ Public Class Form1
             Panel2.BringToFront()
             Panel2.Visible = True
             Panel2.Tag = 3
+            ' The list waits for the answer: Button4 or Button5 shows it again.
+            TreeView1.Visible = False
+            Laden_abbrechen.Visible = False
             p = New Point
 
         Else

@@ -32,6 +32,7 @@ Public Class SpeichernTests
             NoteEingeben(f, 0, 1, "5")
             a.Menue(f).PerformClick()
             Assert.True(f.Panel2.Visible)
+            Assert.False(f.TreeView1.Visible Or f.Laden_abbrechen.Visible)
             If ja Then f.Button4.PerformClick() Else f.Button5.PerformClick()
             Assert.True(a.Danach(f))
             Assert.Equal("", f.MenuItem16.Text)
