@@ -1529,15 +1529,15 @@ endprozedur:
         ' Points show with two digits, so 7 shows as "07". Other grades show with two decimals.
         ' The whole-grade row is hidden in the Kollegstufe.
         If k.kollegstufe Then
-            If lges >= 0 Then Me.Label10.Text = Format(lges, "00").ToString
-            If mges >= 0 Then Me.Label9.Text = Format(mges, "00").ToString
-            If gesT >= 0 Then Me.Label11.Text = Format(gesT, "00").ToString
-            If gesT >= 0 Then Me.Label12.Text = Format(mgesT, "00").ToString
+            If lges >= 0 Then Me.Label10.Text = Format(lges, "00")
+            If mges >= 0 Then Me.Label9.Text = Format(mges, "00")
+            If gesT >= 0 Then Me.Label11.Text = Format(gesT, "00")
+            If gesT >= 0 Then Me.Label12.Text = Format(mgesT, "00")
         Else
-            If lges >= 0 Then Me.Label10.Text = Format(lges, "0.00").ToString
-            If mges >= 0 Then Me.Label9.Text = Format(mges, "0.00").ToString
-            If gesT >= 0 Then Me.Label11.Text = Format(gesT, "0.00").ToString
-            If gesT >= 0 Then Me.Label12.Text = Format(CInt(mgesT), "0").ToString
+            If lges >= 0 Then Me.Label10.Text = Format(lges, "0.00")
+            If mges >= 0 Then Me.Label9.Text = Format(mges, "0.00")
+            If gesT >= 0 Then Me.Label11.Text = Format(gesT, "0.00")
+            If gesT >= 0 Then Me.Label12.Text = Format(CInt(mgesT), "0")
         End If
         Me.Label12.Visible = Not k.kollegstufe
         Me.Label13.Visible = Not k.kollegstufe
