@@ -540,8 +540,6 @@ Public Class Form1
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         Dim p As Point
         If speichern Then
-            p = New Point
-
             p.X = (Screen.PrimaryScreen.WorkingArea.Width - Panel2.Width) / 2
             ' Centres the panel in the working area less 40 pixels, which places it 20 pixels
             ' above the true centre. For example, (268 - 40 - 83) / 2 gives 72.
@@ -554,8 +552,6 @@ Public Class Form1
             Panel2.Location = p
             Panel2.BringToFront()
             Panel2.Visible = True
-            p = New Point
-
             Panel2.Tag = 2
         Else
 
@@ -593,8 +589,6 @@ Public Class Form1
 
         If speichern = True Then
             Dim p As Point
-            p = New Point
-
             p.X = (Screen.PrimaryScreen.WorkingArea.Width - Panel2.Width) / 2
             p.Y = (Screen.PrimaryScreen.WorkingArea.Height - 40 - Panel2.Height) / 2
 
@@ -609,8 +603,6 @@ Public Class Form1
             ' The list waits for the answer: Button4 or Button5 shows it again.
             TreeView1.Visible = False
             Laden_abbrechen.Visible = False
-            p = New Point
-
         Else
             TreeView1.Visible = True
             Laden_abbrechen.Visible = True
@@ -648,7 +640,6 @@ Public Class Form1
             End If
         Next
 
-        mydate = New TreeNode
         mydate = TreeView1.Nodes.Add("Notenbücher")
         If i > -1 Then
             Dim kopf(i) As TreeNode
@@ -674,14 +665,7 @@ Public Class Form1
             mydate.Expand()
 
             TreeView1.Update()
-           
-            Erase kopf
         End If
-
-        j = 0
-        mydate = Nothing
-
-        mydirectory = Nothing
 
     End Sub
 
@@ -924,11 +908,6 @@ Public Class Form1
       
         Call CreateTableStyle()
 
-        ' Clears only the locals. The grid keeps its own reference to the array.
-        Widgets = Nothing
-        w = Nothing
-        Notensammlung = Nothing
-
     End Sub
 
     ''' <summary>
@@ -1018,8 +997,6 @@ Public Class Form1
         Label2.Text = "Spalte " & (k.NBspalten.spalten(nf.CurrentCell.ColumnNumber - 1).Name)
         TextBox1.Text = k.schüler(nf.CurrentCell.RowNumber).noten(nf.CurrentCell.ColumnNumber - 1).kommentar
         Dim p As Point
-        p = New Point
-
         p.X = (Screen.PrimaryScreen.WorkingArea.Width - Panel1.Width) / 2
         ' Horizontally centred and one eighth down the screen: 268 / 8 gives 34.
         p.Y = Screen.PrimaryScreen.WorkingArea.Height / 8
@@ -1028,7 +1005,6 @@ Public Class Form1
         Panel1.BringToFront()
         Keyboard.Enabled = True
 
-        p = New Point
     End Sub
 
 
@@ -1127,7 +1103,7 @@ endprozedur:
             Me.k.schüler(Me.nf.CurrentCell.RowNumber).noten(Me.nf.CurrentCell.ColumnNumber - 1).wert = h
 
             Dim w As Widget
-            Dim Widgets(k.count - 1) As Widget
+            Dim Widgets() As Widget
             ' Only the edited row is rebuilt from k. The other widgets in the bound array keep
             ' their values.
             Widgets = nf.DataSource
@@ -1197,9 +1173,6 @@ endprozedur:
             nf.Enabled = True
             nf.Refresh()
             nf.Focus()
-            Widgets = Nothing
-
-            w = Nothing
 
         End If
     End Sub
@@ -1219,7 +1192,6 @@ endprozedur:
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         Dim p As Point
         If speichern Then
-            p = New Point
             p.X = (Screen.PrimaryScreen.WorkingArea.Width - Panel2.Width) / 2
             p.Y = (Screen.PrimaryScreen.WorkingArea.Height - 40 - Panel2.Height) / 2
             nf.Enabled = False
@@ -1228,7 +1200,6 @@ endprozedur:
             Panel2.Location = p
             Panel2.BringToFront()
             Panel2.Visible = True
-            p = New Point
             Panel2.Tag = 1
         Else
             MenuItem3.Enabled = False
@@ -1352,8 +1323,6 @@ endprozedur:
     Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
 
         Dim p As Point
-        p = New Point
-
         p.X = (Screen.PrimaryScreen.WorkingArea.Width - Panel3.Width) / 2
         p.Y = (Screen.PrimaryScreen.WorkingArea.Height - 40 - Panel3.Height) / 2
         ' Results are computed before the panel is shown, for the row under the current cell.
@@ -1365,8 +1334,6 @@ endprozedur:
         Panel3.Location = p
         Panel3.BringToFront()
         Panel3.Visible = True
-        p = New Point
-
     End Sub
 
     ''' <summary>
