@@ -629,7 +629,7 @@ Public Class Form1
         Dim j As Integer
         i = -1
         ' Format dir and file names for display.
-        Dim mydate As TreeNode
+        Dim myRoot As TreeNode
         Dim currentfile As FileInfo
         ' The first pass counts .dat files so that kopf can be sized exactly; i ends as the count
         ' minus one, or -1 when there are none. The extension test is case-sensitive, so ".DAT"
@@ -640,7 +640,7 @@ Public Class Form1
             End If
         Next
 
-        mydate = TreeView1.Nodes.Add("Notenbücher")
+        myRoot = TreeView1.Nodes.Add("Notenbücher")
         If i > -1 Then
             Dim kopf(i) As TreeNode
             j = 0
@@ -661,8 +661,8 @@ Public Class Form1
                 End If
             Next myFile
 
-            mydate.Nodes.AddRange(kopf)
-            mydate.Expand()
+            myRoot.Nodes.AddRange(kopf)
+            myRoot.Expand()
 
             TreeView1.Update()
         End If
