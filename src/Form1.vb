@@ -930,28 +930,27 @@ Public Class Form1
         dgTableStyle.GridColumnStyles.Add(textColNM)
 
         Dim textColN(49) As DataGridTextBoxColumn
-        ' This local k shadows the field k, which is why the field is reached as Me.k below.
-        Dim k As Integer
+        Dim i As Integer
 
-        For k = 0 To Me.k.NBspalten.count - 1
-            textColN(k) = New DataGridTextBoxColumn
+        For i = 0 To Me.k.NBspalten.count - 1
+            textColN(i) = New DataGridTextBoxColumn
             ' Must match a Widget property name from N0 to N49. More than 50 columns would
             ' overflow textColN.
-            textColN(k).MappingName = "N" & k.ToString
-            textColN(k).HeaderText = Me.k.NBspalten.spalten(k).Name
-            textColN(k).Width = 60
+            textColN(i).MappingName = "N" & i.ToString
+            textColN(i).HeaderText = Me.k.NBspalten.spalten(i).Name
+            textColN(i).Width = 60
 
-            dgTableStyle.GridColumnStyles.Add(textColN(k))
+            dgTableStyle.GridColumnStyles.Add(textColN(i))
         Next
         Dim grafik As Graphics
         grafik = nf.CreateGraphics
         Dim Breit As Integer
         Breit = 0
-        For k = 0 To Me.k.count - 1
+        For i = 0 To Me.k.count - 1
 
             ' The name column is as wide as the longest name plus one "M" as margin.
-            If Breit < grafik.MeasureString(Me.k.schüler(k).Name + "M", nf.Font).Width Then
-                Breit = grafik.MeasureString(Me.k.schüler(k).Name + "M", nf.Font).Width
+            If Breit < grafik.MeasureString(Me.k.schüler(i).Name + "M", nf.Font).Width Then
+                Breit = grafik.MeasureString(Me.k.schüler(i).Name + "M", nf.Font).Width
 
             End If
 
